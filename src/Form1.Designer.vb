@@ -1,0 +1,65 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents オプションToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents スイッチ操作方法ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PIC32接続ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PIC32切断ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox_ROM情報 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Button_カートリッジ交換_自動 As System.Windows.Forms.Button
+    Friend WithEvents Button_ROM情報 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox_RAM_自動 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button_RAM読み込み_自動 As System.Windows.Forms.Button
+    Friend WithEvents Button_RAM書き込み_自動 As System.Windows.Forms.Button
+    Friend WithEvents CheckBox_保存_自動 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label_W_CRC_自動 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label_R_CRC_自動 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox_ROM_自動 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button_ROM_READ As System.Windows.Forms.Button
+    Friend WithEvents RadioButton_自動_拡張子SMD As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton_自動_拡張子BIN As System.Windows.Forms.RadioButton
+    Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents ListView1 As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents Button_ROM吸い出し_手動 As System.Windows.Forms.Button
+    Friend WithEvents ComboBox_手動_ROMサイズ As System.Windows.Forms.ComboBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Button_セーブ読込_手動 As System.Windows.Forms.Button
+    Friend WithEvents ComboBox_手動_RAMサイズ As System.Windows.Forms.ComboBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox_RAM_手動 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label_W_CRC_手動 As System.Windows.Forms.Label
+    Friend WithEvents Button_セーブ書込_手動 As System.Windows.Forms.Button
+    Friend WithEvents Label_R_CRC_手動 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox_ROM_手動 As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton_手動_拡張子SMD As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton_手動_拡張子BIN As System.Windows.Forms.RadioButton
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox_手動_読み込み方法 As System.Windows.Forms.ComboBox
+    Friend WithEvents RadioButton_手動_拡張子32X As System.Windows.Forms.RadioButton
+    Friend WithEvents Button_カートリッジ交換_手動 As System.Windows.Forms.Button
+    Friend WithEvents Button_カートリッジセットOK As System.Windows.Forms.Button
+    Friend WithEvents CheckBox_SAVE_手動 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_ダンプ表示_自動 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_ダンプ表示_手動 As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents デバッグToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents デバッグ_SMDROM読込 As System.Windows.Forms.ToolStripMenuItem
+
+End Class

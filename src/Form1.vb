@@ -48,9 +48,9 @@ Partial Public Class Form1
 #Region "  Form1_Load"
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
-            ' Counts every running process with this executable's name, the current one included,
-            ' so a result above 1 means another copy is already running.
-            If Diagnostics.Process.GetProcessesByName(Diagnostics.Process.GetCurrentProcess.ProcessName).Length > 1 Then
+            ' Counts every running process of this executable, the current one included, so a
+            ' result above 1 means another copy is already running.
+            If 同名プロセス数() > 1 Then
                 MessageBox.Show(Me, "多重起動はできません。", "ＲＡＭツール", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 ' Closing from Load still raises FormClosing; Exit Sub keeps the rest of setup and
                 ' the exit handler registration from running.

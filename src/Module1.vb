@@ -73,6 +73,25 @@ Module Module1
     End Sub
 #End Region
 
+#Region "多重起動"
+    ''' <summary>
+    ''' この実行ファイルで動いているプロセスの数。Mono では他のプロセスの名前が "mono-sgen" などになるので、
+    ''' そのコマンドラインにこの実行ファイルがあるものも数える。
+    ''' </summary>
+    Public Function 同名プロセス数() As Integer
+        Dim NAME As String = Diagnostics.Process.GetCurrentProcess.ProcessName
+        Dim N As Integer = 0
+        For Each P As Diagnostics.Process In Diagnostics.Process.GetProcesses()
+            If P.ProcessName = NAME Then
+                N += 1
+            ElseIf P.ProcessName.StartsWith("mono") AndAlso IO.File.Exists("/proc/" & P.Id & "/cmdline") Then
+                If IO.File.ReadAllText("/proc/" & P.Id & "/cmdline").Contains(NAME & ".exe") Then N += 1
+            End If
+        Next
+        Return N
+    End Function
+#End Region
+
 #Region "CRC・ファイル・スイッチ"
     ''' <summary>DATA(FIRST ~ LAST) の CRC-32 を16進8桁で返す。</summary>
     Public Function CRC計算(ByVal DATA() As Byte, ByVal FIRST As Integer, ByVal LAST As Integer) As String

@@ -562,6 +562,7 @@ Partial Public Class Form1
 
         Dim I, J As Integer
 
+        書込中SW = 1
         プログレスバー設定1(0, &H1FFFF)
 
         Dim ADD As Integer
@@ -624,6 +625,7 @@ Partial Public Class Form1
         プログレスバー設定3()
 
         カメレオン入出力ポート設定(&HDE)
+        書込中SW = 0
     End Sub
 
     Public Sub BUCKUP_RAM()

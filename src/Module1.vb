@@ -219,8 +219,8 @@ Module Module1
 #End Region
 
 #Region "ROM 読込"
-    ''' <summary>MD の ROM をバイトアドレス ADDR から SIZE バイト、SMD 順で ReadData に読む。PRESERVE は使わない。</summary>
-    Public Sub MD_ROM_READ_SMD_4000(ByVal ADDR As Integer, ByVal SIZE As Integer, ByVal PRESERVE As Boolean)
+    ''' <summary>MD の ROM をバイトアドレス ADDR から SIZE バイト、SMD 順で ReadData に読む。FLAG は使わない。</summary>
+    Public Sub MD_ROM_READ_SMD_4000(ByVal ADDR As Integer, ByVal SIZE As Integer, ByVal FLAG As Boolean)
         MD_VR_READ_BIN2(ADDR, SIZE)
         SMD_SMD()
     End Sub

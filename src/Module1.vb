@@ -61,6 +61,7 @@ Module Module1
 
     ''' <summary>ReadData(0 ~ SIZE-1) を1行16バイトでログに出す。アドレスは START から数える。</summary>
     Public Sub ダンプ表示2(ByVal START As Integer, ByVal SIZE As Integer)
+        Dim LINES As New List(Of ListViewItem)
         For I As Integer = 0 To SIZE - 1 Step 16
             Dim HEX_STR As String = ""
             Dim CHR_STR As String = ""
@@ -68,8 +69,11 @@ Module Module1
                 HEX_STR &= 表示１６進文字列(ReadData(J)) & " "
                 CHR_STR &= 表示文字列(ReadData(J))
             Next
-            LIST_MSG(Hex(START + I).PadLeft(8, "0"c) & " : " & HEX_STR & ": " & CHR_STR)
+            LINES.Add(New ListViewItem(Hex(START + I).PadLeft(8, "0"c) & " : " & HEX_STR & ": " & CHR_STR))
         Next
+        ' まとめて追加する (1行ずつ表示させると長いダンプが遅い)
+        LIST1.Items.AddRange(LINES.ToArray())
+        LIST1.Items(LIST1.Items.Count - 1).EnsureVisible()
     End Sub
 #End Region
 

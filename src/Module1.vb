@@ -19,6 +19,7 @@ Module Module1
 
     Dim 表示１６進文字列(255) As String
     Dim 表示文字列(255) As String
+    Dim 表示時刻 As New Diagnostics.Stopwatch
 
 #Region "ログ・プログレスバー・ダンプ"
     Public Sub LIST_MSG(ByVal MSG As String)
@@ -39,7 +40,10 @@ Module Module1
 
     Public Sub プログレスバー設定2(ByVal STP As Integer)
         メイン_HDL.ProgressBar1.Value = Math.Min(メイン_HDL.ProgressBar1.Value + STP, メイン_HDL.ProgressBar1.Maximum)
+        ' 画面の更新は 50 ms ごと (呼ぶたびに更新すると Mono では1回 15 ms ほどかかる)
+        If 表示時刻.IsRunning AndAlso 表示時刻.ElapsedMilliseconds < 50 Then Exit Sub
         Application.DoEvents()
+        表示時刻.Restart()
     End Sub
 
     Public Sub プログレスバー設定3()

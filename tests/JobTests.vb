@@ -229,13 +229,13 @@ Public Class JobTests
     End Function
 
     ' The six types: list index, save size, MD2_SAVE_KIND, a ROM cartridge there (else the backup RAM cartridge).
+    Public Shared ReadOnly Property SaveTypes As Object()() = {
+        New Object() {0, &H2000, Nothing, True}, New Object() {1, &H8000, Nothing, True},
+        New Object() {2, &H200, Nothing, True}, New Object() {3, &H200, Nothing, True},
+        New Object() {4, &H80, "24lc01", True}, New Object() {5, &H20000, Nothing, False}}
+
     <Theory>
-    <InlineData(0, &H2000, Nothing, True)>
-    <InlineData(1, &H8000, Nothing, True)>
-    <InlineData(2, &H200, Nothing, True)>
-    <InlineData(3, &H200, Nothing, True)>
-    <InlineData(4, &H80, "24lc01", True)>
-    <InlineData(5, &H20000, Nothing, False)>
+    <MemberData(NameOf(SaveTypes))>
     Public Sub Job10_ManualSaveRead_EachType(index As Integer, size As Integer, kind As String, cart As Boolean)
         Ui.Run(Sub()
                    Dim sav = Pattern(size, 5)
@@ -250,12 +250,7 @@ Public Class JobTests
     End Sub
 
     <Theory>
-    <InlineData(0, &H2000, Nothing, True)>
-    <InlineData(1, &H8000, Nothing, True)>
-    <InlineData(2, &H200, Nothing, True)>
-    <InlineData(3, &H200, Nothing, True)>
-    <InlineData(4, &H80, "24lc01", True)>
-    <InlineData(5, &H20000, Nothing, False)>
+    <MemberData(NameOf(SaveTypes))>
     Public Sub Job11_ManualSaveWrite_EachType(index As Integer, size As Integer, kind As String, cart As Boolean)
         Ui.Run(Sub()
                    Dim neu = Pattern(size, 9)

@@ -9,7 +9,14 @@ Public Class SMDデバッグ
         End If
         ' 空欄は "&H" だけになり変換できないので 0 にする
         If TextBox_ADDR.Text = "" Then TextBox_ADDR.Text = "0"
-        Dim ADDR As Integer = CType("&H" + TextBox_ADDR.Text, Integer)
+        Dim ADDR As Integer
+        Try
+            ADDR = CType("&H" + TextBox_ADDR.Text, Integer)
+        Catch ex As InvalidCastException
+            LIST_MSG("SMD：16進数で入力してください")
+            LIST_COLOR(Color.Red)
+            Exit Sub
+        End Try
 
         カメレオン入出力ポート設定(&HDE)
         カメレオン制御ポート設定(&HF9)

@@ -27,10 +27,16 @@ Public Class SMSデバッグ
         Dim wk_fffe As Integer
         Dim wk_ffff As Integer
 
-        ' Each box takes at most two hex digits, so values run 00 to FF; non-hex text throws here.
-        wk_fffd = CType("&H" + TextBox_FFFD_DATA.Text, Integer)
-        wk_fffe = CType("&H" + TextBox_FFFE_DATA.Text, Integer)
-        wk_ffff = CType("&H" + TextBox_FFFF_DATA.Text, Integer)
+        ' Each box takes at most two hex digits, so values run 00 to FF; non-hex text is refused.
+        Try
+            wk_fffd = CType("&H" + TextBox_FFFD_DATA.Text, Integer)
+            wk_fffe = CType("&H" + TextBox_FFFE_DATA.Text, Integer)
+            wk_ffff = CType("&H" + TextBox_FFFF_DATA.Text, Integer)
+        Catch ex As InvalidCastException
+            LIST_MSG("SMS：16進数で入力してください")
+            LIST_COLOR(Color.Red)
+            Exit Sub
+        End Try
 
         ' $FFFC ~ $FFFF
         Dim set_Bank As Integer

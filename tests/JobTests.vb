@@ -312,6 +312,11 @@ Public Class JobTests
                    Assert.Equal(&H400, l.Length)
                    Assert.StartsWith("00004000 : " & Hex16(img, &H4000), l(0))
                    Assert.StartsWith("00007FF0 : " & Hex16(img, &H7FF0), l(&H3FF))
+                   ' An address that is not hex is refused in the log, and nothing is read or dumped.
+                   d.TextBox_ADDR.Text = "40G0"
+                   d.Button_SMD_READ.PerformClick()
+                   Assert.Equal({"SMD：16進数で入力してください"}, Log(f))
+                   Assert.Equal(Drawing.Color.Red, LogColor(f, "SMD：16進数で入力してください"))
                    f.Close()
                End Sub)
     End Sub
@@ -341,6 +346,11 @@ Public Class JobTests
                    d.Button_SMS_BANK.PerformClick()
                    Assert.Equal("0", d.TextBox_FFFE_DATA.Text)
                    Assert.StartsWith("00004000 : " & Hex16(img, 0), Log(f)(0))
+                   ' A bank box that is not hex is refused in the log, and nothing is dumped.
+                   d.TextBox_FFFE_DATA.Text = "G"
+                   d.Button_SMS_BANK.PerformClick()
+                   Assert.Equal({"SMS：16進数で入力してください"}, Log(f))
+                   Assert.Equal(Drawing.Color.Red, LogColor(f, "SMS：16進数で入力してください"))
                    f.Close()
                End Sub)
     End Sub

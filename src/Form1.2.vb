@@ -380,7 +380,7 @@ Partial Public Class Form1
         Dim MBO As Integer = MsgBoxResult.Yes
 
         If ER_CHK = True Then
-            MBO = MsgBox("サムNGです。" & vbCrLf & "保存しますか？", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, "サムNG")
+            MBO = MsgBox("サムNGです。" & vbCrLf & "保存しますか？", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "サムNG")
         End If
 
         If MBO = MsgBoxResult.Yes Then
@@ -590,7 +590,7 @@ Partial Public Class Form1
         Dim MBO As Integer = MsgBoxResult.Yes
 
         If サムチェックスキップ = True Then
-            MBO = MsgBox("サムNGです。" & vbCrLf & "保存しますか？", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, "サムNG")
+            MBO = MsgBox("サムNGです。" & vbCrLf & "保存しますか？", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "サムNG")
         End If
 
         If MBO = MsgBoxResult.Yes Then

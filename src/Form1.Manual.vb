@@ -170,7 +170,7 @@ Partial Public Class Form1
         RadioButton_自動_拡張子BIN.Text = "bin"
         RadioButton_自動_拡張子SMD.Enabled = True
 
-        CRAT = 99
+        CART_TYPE = 99
     End Sub
 
     ''' <summary>
@@ -684,7 +684,7 @@ Partial Public Class Form1
         Button_カートリッジセットOK.Enabled = False
         Button_カートリッジ交換_手動.Enabled = True
 
-        CRAT = 2
+        CART_TYPE = 2
 
         LIST_MSG("ROM情報取得OK")
         LIST_MSG("")

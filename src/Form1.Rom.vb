@@ -153,7 +153,7 @@ Partial Public Class Form1
         End If
 
         取得OK_セットOK_イネーブル()
-        CRAT = &H0
+        CART_TYPE = &H0
         LIST_MSG("ROM情報取得OK")
         LIST_MSG("")
     End Sub
@@ -233,7 +233,7 @@ Partial Public Class Form1
             LIST_MSG("⑤MDアダプターの電源スイッチを「ＯＮ」にしてください。")
             LIST_MSG("")
             クリア()
-            ' On failure the labels are cleared and CRAT keeps its earlier value.
+            ' On failure the labels are cleared and CART_TYPE keeps its earlier value.
             Exit Sub
         End If
 
@@ -251,9 +251,9 @@ Partial Public Class Form1
         RadioButton_自動_拡張子BIN.Checked = True
         RadioButton_自動_拡張子SMD.Enabled = False
         取得OK_セットOK_イネーブル()
-        ' CRAT 1 makes the RAM button use RAM_READ_FANTSY_STAR; any value other than 0 or 1 makes
+        ' CART_TYPE 1 makes the RAM button use RAM_READ_FANTSY_STAR; any value other than 0 or 1 makes
         ' that button do nothing.
-        CRAT = &H1
+        CART_TYPE = &H1
         LIST_MSG("ROM情報取得OK")
         LIST_MSG("")
     End Sub
@@ -644,10 +644,10 @@ Partial Public Class Form1
 
     Private Sub Button_READ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_RAM読み込み_自動.Click
 
-        If CRAT = &H0 Then
+        If CART_TYPE = &H0 Then
             RAM_READ_SMD()
 
-        ElseIf CRAT = &H1 Then
+        ElseIf CART_TYPE = &H1 Then
             RAM_READ_FANTSY_STAR()
         End If
     End Sub

@@ -126,9 +126,9 @@ Partial Public Class Form1
 #End Region
 
 #Region "自動: セーブデータ"
-    ''' <summary>ROM情報で分かったセーブメモリを1回読む (CRAT 1: ファンタシースター復刻版の RAM)。</summary>
+    ''' <summary>ROM情報で分かったセーブメモリを1回読む (CART_TYPE 1: ファンタシースター復刻版の RAM)。</summary>
     Private Sub セーブ読込()
-        If CRAT = 1 Then
+        If CART_TYPE = 1 Then
             MARK3_RAM切替(&H8)
             SMS_ROM_READ(&H8000, DB_SAVE_SIZE)
             MARK3_RAM切替(&H0)
@@ -144,7 +144,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub セーブ書込()
-        If CRAT = 1 Then
+        If CART_TYPE = 1 Then
             書込中SW = 1
             MARK3_RAM切替(&H8)
             バス書込(&H8000, WriteData, DB_SAVE_SIZE)
@@ -175,11 +175,11 @@ Partial Public Class Form1
 
     ''' <summary>MD のセーブメモリは1ワード1バイト(奇数バイト)で .srm にする。EEPROM とマーク３ はそのまま。</summary>
     Private Function セーブ2バイト() As Boolean
-        Return CRAT = 0 AndAlso DB_SAVE_TYPE <> 1
+        Return CART_TYPE = 0 AndAlso DB_SAVE_TYPE <> 1
     End Function
 
     Private Function セーブ無し() As Boolean
-        If CRAT = 0 AndAlso DB_SAVE_TYPE = 0 Then
+        If CART_TYPE = 0 AndAlso DB_SAVE_TYPE = 0 Then
             LIST_MSG("セーブデータ：このカートリッジにはセーブデータがありません")
             LIST_MSG("")
             Return True
@@ -251,7 +251,7 @@ Partial Public Class Form1
 
     ''' <summary>.srm を ROM情報で分かったセーブメモリに書き、読み直して CRC32 を比べる。</summary>
     Private Sub Button_WRITE_Click(sender As Object, e As EventArgs) Handles Button_RAM書き込み_自動.Click
-        If CRAT > 1 OrElse セーブ無し() Then Exit Sub
+        If CART_TYPE > 1 OrElse セーブ無し() Then Exit Sub
         If ファイルを開く("SRMファイル|*.srm") = False Then Exit Sub
 
         EEPROM_ERR = False

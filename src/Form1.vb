@@ -9,7 +9,7 @@ Partial Public Class Form1
     Dim DB_SAVE_SIZE As Integer
     Dim DB_SAVE_TYPE As Integer
     Dim GAME_HARD As String
-    Dim CRAT As Byte
+    Dim CART_TYPE As Byte
     Dim EEPROM_ERR As Boolean
     Dim DB_SUM As Integer
     Dim ロックオン As Boolean

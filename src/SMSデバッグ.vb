@@ -40,27 +40,27 @@ Public Class SMSデバッグ
 
         ' $FFFC ~ $FFFF
         Dim set_Bank As Integer
-        Dim set_C_Flash_Addr As Integer
-        Dim set_C_Flash_Data As Integer
-        Dim set_C_Flash_Receive_Data As Byte()
+        Dim set_Dump_Addr As Integer
+        Dim set_Bank_Data As Integer
+        Dim set_Receive_Data As Byte()
 
-        Dim wk_Social_0 As String
-        Dim wk_Social_1 As String
+        Dim wk_RAM_On As String
+        Dim wk_RAM_Bank As String
 
         If RadioButton_SMS_FFFD.Checked = True Then
             set_Bank = &HFFFD
-            set_C_Flash_Addr = &H0
-            set_C_Flash_Data = wk_fffd
+            set_Dump_Addr = &H0
+            set_Bank_Data = wk_fffd
 
         ElseIf RadioButton_SMS_FFFE.Checked = True Then
             set_Bank = &HFFFE
-            set_C_Flash_Addr = &H4000
-            set_C_Flash_Data = wk_fffe
+            set_Dump_Addr = &H4000
+            set_Bank_Data = wk_fffe
 
         ElseIf RadioButton_SMS_FFFF.Checked = True Then
             set_Bank = &HFFFF
-            set_C_Flash_Addr = &H8000
-            set_C_Flash_Data = wk_ffff
+            set_Dump_Addr = &H8000
+            set_Bank_Data = wk_ffff
 
         ElseIf RadioButton_SMS_FFFC.Checked = True Then
 
@@ -71,26 +71,26 @@ Public Class SMSデバッグ
             '   01  下位4Mbitの選択        0=下位4Mbit/8kByteを選択
             ' ================================================
             If RadioButton_RAM1.Checked = True Then
-                wk_Social_0 = "1" ' 上位
-                wk_Social_1 = "0" ' 下位
+                wk_RAM_On = "1" ' 上位
+                wk_RAM_Bank = "0" ' 下位
             ElseIf RadioButton_RAM2.Checked = True Then
-                wk_Social_0 = "1" ' 上位
-                wk_Social_1 = "1" ' 下位
+                wk_RAM_On = "1" ' 上位
+                wk_RAM_Bank = "1" ' 下位
             Else
-                wk_Social_0 = "0" ' 上位
-                wk_Social_1 = "0" ' 下位
+                wk_RAM_On = "0" ' 上位
+                wk_RAM_Bank = "0" ' 下位
             End If
 
             ' RAM & endBANK No 計算
             Dim wk_y As Integer
             ' Bits 3 and 2 choose the RAM mode: RAM01 gives "00001000" = &H08, RAM02 gives
             ' "00001100" = &H0C, ROM gives 0.
-            wk_y = System.Convert.ToInt32("0000" + wk_Social_0 + wk_Social_1 + "00", 2)
+            wk_y = System.Convert.ToInt32("0000" + wk_RAM_On + wk_RAM_Bank + "00", 2)
 
             set_Bank = &HFFFC
             ' $FFFC has no window of its own, so the dump reads $8000-$BFFF.
-            set_C_Flash_Addr = &H8000
-            set_C_Flash_Data = wk_y
+            set_Dump_Addr = &H8000
+            set_Bank_Data = wk_y
 
         End If
 
@@ -99,22 +99,22 @@ Public Class SMSデバッグ
         カメレオン制御ポート設定(&HF9)      ' ROM 動作
 
         ' DUMMY 受信(1 データ)
-        set_C_Flash_Receive_Data = New Byte(0) {}                   ' 受信データクリア
-        データ読取1byte(set_C_Flash_Receive_Data, &H8000)           ' 1 byte 読み込み（実質ダミー）
+        set_Receive_Data = New Byte(0) {}                   ' 受信データクリア
+        データ読取1byte(set_Receive_Data, &H8000)           ' 1 byte 読み込み（実質ダミー）
 
         ' バンクレジスタ データ転送
         カメレオン入出力ポート設定(&HFF)        ' 後続の出力データI/O設定値
         カメレオン制御ポート設定(&HFF)          ' RAM & endBANK 動作
-        One_Command(set_Bank, set_C_Flash_Data, &HF1, &HF9)
+        One_Command(set_Bank, set_Bank_Data, &HF1, &HF9)
 
         ' ダンプリスト
         カメレオン入出力ポート設定(&HFE)        ' 後続の入力データI/O設定値
         カメレオン制御ポート設定(&HF9)          ' ROM 動作
 
         ' Always &H4000 bytes, one 16 KB bank starting at the window base.
-        SMS_ROM_READ(set_C_Flash_Addr, &H4000)
+        SMS_ROM_READ(set_Dump_Addr, &H4000)
 
-        ダンプ表示2(set_C_Flash_Addr, &H4000)
+        ダンプ表示2(set_Dump_Addr, &H4000)
 
         ' ROM 動作に設定
         カメレオン入出力ポート設定(&HDE)        ' 後続の入力データI/O設定値

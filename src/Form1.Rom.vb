@@ -25,12 +25,13 @@ Partial Public Class Form1
             カメレオン制御ポート設定(&HF9)
             カメレオン入出力ポート設定(&HDE)
             ' ReadData is overwritten by the read at 0x200000 and by SMD_BIN, so its contents on
-            ' entry are copied here and put back at 90; the checksum step after the If then works
-            ' on the buffer as it was before the probe.
+            ' entry are copied here and put back after the title checks; the checksum step after
+            ' the If then works on the buffer as it was before the probe.
             Dim TEMP As Byte() = New Byte(&H3FFFF) {}
             TEMP = ReadData.Clone
-            ' 0x200000 is the end of the base cartridge's own ROM (the fallback size at 85), so
-            ' the title read from here belongs to whatever cartridge is attached on top.
+            ' 0x200000 is the end of the base cartridge's own ROM (the size used below when no
+            ' title matches), so the title read from here belongs to whatever cartridge is
+            ' attached on top.
             MD_ROM_READ_SMD_4000(&H200000, &H4000, False)
             SMD_BIN()
             Dim SMD_TITLE_2(1) As String
@@ -75,7 +76,7 @@ Partial Public Class Form1
             SMD_RAM_SIZE = SMD_RAM_TYPE_SIZE()
 
             ' These titles get a fixed save size and type instead of the values from the header.
-            ' The type codes are 1 EEPROM, 2 FRAM and 3 SRAM, as decoded at 145.
+            ' The type codes are 1 EEPROM, 2 FRAM and 3 SRAM, as SMD_RAM_TYPE_SIZE decodes them.
             If SMD_TITLE(0) = "SUPER HYDLIDE" Then
                 DB_SAVE_SIZE = &H2000
                 DB_SAVE_TYPE = 3

@@ -508,28 +508,24 @@ Public Class EEPROM読書
     Function SCL_H_SDA_READ() As Byte
         Dim Temp(64) As Byte
         Dim Temp1(0) As Byte
-        Dim i As Byte
         'SDAから入力
         カメレオン入出力ポート設定(254)
         カメレオン制御ポート設定(255)           'SCL＝H
         Temp(0) = &H40                          'データ読み込みコマンド
         カメレオンコマンド書込(Temp, 1)         'コマンド発行(SDAの値を読む)
         カメレオンデータ読取(Temp1, 1)
-        i = Temp1(0) And 1
-        Return i
+        Return Temp1(0) And 1
     End Function
     Function SCL_L_SDA_READ() As Byte
         Dim Temp(64) As Byte
         Dim Temp1(0) As Byte
-        Dim i As Byte
         'SDAから入力
         カメレオン入出力ポート設定(254)
         カメレオン制御ポート設定(0)           'SCL＝L
         Temp(0) = &H40                          'データ読み込みコマンド
         カメレオンコマンド書込(Temp, 1)         'コマンド発行(SDAの値を読む)
         カメレオンデータ読取(Temp1, 1)
-        i = Temp1(0) And 1
-        Return i
+        Return Temp1(0) And 1
     End Function
     ''' <summary>
     ''' Returns True on failure, when SDA is still high on the ninth clock. The message is logged in

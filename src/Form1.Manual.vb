@@ -196,8 +196,6 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button_ROM吸い出し手動_Click(sender As Object, e As EventArgs) Handles Button_ROM吸い出し_手動.Click
-        Dim BUF(64) As Byte
-
         イネーブル(False)
 
         ' Sizes step by 0x20000 up to 0xC0000, then by 0x40000 up to 0x400000. Index 6 is
@@ -388,9 +386,7 @@ Partial Public Class Form1
                 backup(I * 2 + 1) = ReadData(I)
             Next
 
-            ReDim ReadData(DB_SAVE_SIZE * 2 - 1)
-
-            ReadData = DirectCast(backup.Clone(), Byte())
+            ReadData = backup
         End If
 
 
@@ -436,7 +432,6 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button_セーブ書込_手動_Click(sender As Object, e As EventArgs) Handles Button_セーブ書込_手動.Click
-        Dim BUF(64) As Byte
         ' The save memory is written and read at 0x200000 for every type except EEPROM and the
         ' backup RAM write, which take no address here.
         Dim Address As Integer = &H200000
@@ -487,8 +482,7 @@ Partial Public Class Form1
             For I = 0 To DB_SAVE_SIZE - 1
                 backup(I) = WriteData(I * 2 + 1)
             Next
-            ReDim WriteData(DB_SAVE_SIZE - 1)
-            WriteData = DirectCast(backup.Clone(), Byte())
+            WriteData = backup
 
         End If
 

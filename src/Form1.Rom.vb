@@ -6,8 +6,7 @@ Partial Public Class Form1
     Public Sub SMD_ROM_INFO()
 
         ロックオン = False
-        Dim SMD_TITLE(1) As String
-        SMD_TITLE = Module1.SMD_TITLE()
+        Dim SMD_TITLE As String() = Module1.SMD_TITLE()
         Dim ROM_HST As Integer
         Dim S_TYPE As String
 
@@ -27,15 +26,13 @@ Partial Public Class Form1
             ' ReadData is overwritten by the read at 0x200000 and by SMD_BIN, so its contents on
             ' entry are copied here and put back after the title checks; the checksum step after
             ' the If then works on the buffer as it was before the probe.
-            Dim TEMP As Byte() = New Byte(&H3FFFF) {}
-            TEMP = ReadData.Clone
+            Dim TEMP As Byte() = ReadData.Clone
             ' 0x200000 is the end of the base cartridge's own ROM (the size used below when no
             ' title matches), so the title read from here belongs to whatever cartridge is
             ' attached on top.
             MD_ROM_READ_SMD_4000(&H200000, &H4000, False)
             SMD_BIN()
-            Dim SMD_TITLE_2(1) As String
-            SMD_TITLE_2 = Module1.SMD_TITLE()
+            Dim SMD_TITLE_2 As String() = Module1.SMD_TITLE()
 
             ' These titles are compared exactly, internal runs of spaces included; altering the
             ' spacing stops the match and falls through to the plain 2 MB case.
@@ -68,12 +65,11 @@ Partial Public Class Form1
                 DB_SAVE_TYPE = &H0
             End If
 
-            ReadData = TEMP.Clone
+            ReadData = TEMP
 
         Else
             ROM_HST = SMD_ROM_SIZE()
-            Dim SMD_RAM_SIZE(1) As Integer
-            SMD_RAM_SIZE = SMD_RAM_TYPE_SIZE()
+            Dim SMD_RAM_SIZE As Integer() = SMD_RAM_TYPE_SIZE()
 
             ' These titles get a fixed save size and type instead of the values from the header.
             ' The type codes are 1 EEPROM, 2 FRAM and 3 SRAM, as SMD_RAM_TYPE_SIZE decodes them.
@@ -263,7 +259,7 @@ Partial Public Class Form1
     ''' Returns {"0", ""} when the title is not in the list. DIODE_TITLE refills the table on every
     ''' call.
     ''' </summary>
-    Public Function DIODE_TITLE_SEEK(ByVal TITLE As String)
+    Public Function DIODE_TITLE_SEEK(ByVal TITLE As String) As String()
 
         DIODE_TITLE()
         Dim BD(1) As String
@@ -300,8 +296,7 @@ Partial Public Class Form1
     Private Sub Button_ROM_READ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_ROM_READ.Click
 
         イネーブル(False)
-        Dim DIO(1) As String
-        DIO = DIODE_TITLE_SEEK(DB_TITLE1)
+        Dim DIO As String() = DIODE_TITLE_SEEK(DB_TITLE1)
 
         ' For lock-on carts SMD_ROM_INFO has already shown the switch message, so it is not shown
         ' again here.
@@ -531,7 +526,7 @@ Partial Public Class Form1
         カメレオン制御ポート設定(&HF9)
         MD_ROM_READ_SMD_4000(&H380000, &H80000, False)
         Array.Copy(ReadData, 0, SSF2, &H480000, &H80000)
-        ReadData = SSF2.Clone
+        ReadData = SSF2
     End Sub
 
     Public Sub PHANTASY_STAR_FUKKOKU()
@@ -570,7 +565,7 @@ Partial Public Class Form1
         Loop Until PSC = &H20
 
         プログレスバー設定3()
-        ReadData = PHAN.Clone
+        ReadData = PHAN
         Dim SUM As Integer = SMS_CLC_SUM()
         Dim サムチェックスキップ As Boolean
 

@@ -248,9 +248,7 @@ Partial Public Class Form1
 #End Region
 #Region "  Button_ROM情報_Click"
     Private Sub Button_ROM情報_Click(sender As Object, e As EventArgs) Handles Button_ROM情報.Click
-        Dim IOポート As Integer
-        IOポート = &HDE
-        カメレオン入出力ポート設定(IOポート)
+        カメレオン入出力ポート設定(&HDE)
         カメレオン制御ポート設定(&HF9)
         ' The checks below index ReadData from offset 256 on, so both calls must run first.
         MD_ROM_READ_SMD_4000(0, 16384, False)
@@ -278,8 +276,7 @@ Partial Public Class Form1
         Else
             ' No "SEGA" mark, so a second read routine is tried and the title is checked instead.
             MD_VR_READ_BIN(&H0, &H200)
-            Dim タイトル1(1) As String
-            タイトル1 = SMD_TITLE()
+            Dim タイトル1 As String() = SMD_TITLE()
             ' Exact string match. Any other title, including an empty one, takes the Mark III
             ' path.
             If タイトル1(0) = "バーチャレーシング" Then

@@ -419,7 +419,7 @@ Partial Public Class Form1
             MSG = vbYes
 
             If COMP_SAVE Then
-                MSG = MsgBox("CRC32不一致です。" & vbNewLine & "保存しますか？", vbYesNo + vbQuestion + vbCritical, "CRC32不一致")
+                MSG = MsgBox("CRC32不一致です。" & vbNewLine & "保存しますか？", vbYesNo + vbCritical, "CRC32不一致")
             End If
 
             If MSG = vbYes Then

@@ -238,7 +238,7 @@ Partial Public Class Form1
             LIST_MSG("セーブデータ：読込状況 [読込NG 1回目と2回目のCRC32不一致]")
             LIST_COLOR(Color.Red)
             If CheckBox_保存_自動.Checked Then
-                MSG = MsgBox("CRC32不一致です。" & vbNewLine & "保存しますか？", vbYesNo + vbQuestion + vbCritical, "CRC32不一致")
+                MSG = MsgBox("CRC32不一致です。" & vbNewLine & "保存しますか？", vbYesNo + vbCritical, "CRC32不一致")
             End If
         End If
         LIST_MSG("セーブデータ：読込完了")
